@@ -146,7 +146,7 @@ Partial Public Class frmSettings
         End With
 
         'Store newest selection and key vars
-        wsLastType = CInt(txtType.Text)
+        wsLastType = CInt(txtType.Value)
         With wsTempType(wsLastType)
             txtWave.Text = .atWave
             cmbStyle.Text = .atStyle
@@ -161,8 +161,8 @@ Partial Public Class frmSettings
         Dim oResult As DialogResult
 
         'Check and Create sounds folder
-        If File.Exists(Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetName.CodeBase) & "\Sounds\") = False Then
-            Directory.CreateDirectory(Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetName.CodeBase) & "\Sounds\")
+        If File.Exists(Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location) & "\Sounds\") = False Then
+            Directory.CreateDirectory(Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location) & "\Sounds\")
         End If
 
         'Display Windows open dialog
@@ -170,8 +170,8 @@ Partial Public Class frmSettings
         With ofdlgOpen
             .Filter = "(Wave *.wav)|*.wav|(All *.*)|*.*"
             .FileName = ""
-            ' The Sounds folder sits beside the running assembly, from its CodeBase path.
-            .InitialDirectory = Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetName.CodeBase) & _
+            ' The Sounds folder sits beside the running assembly, from its Location path.
+            .InitialDirectory = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location) & _
                 "\Sounds\"
             oResult = .ShowDialog
         End With

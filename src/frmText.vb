@@ -1,0 +1,3 @@
+Public Class frmText
+
+End Class
