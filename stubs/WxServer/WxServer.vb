@@ -3,11 +3,6 @@
 ' CODE|Description|Counties|yyyy-MM-dd HH:mm for an alarm), then the text. On "P" & CODE & "ÿ" it
 ' sends that file to the client that asked; every second it sends each file added or changed in
 ' FOLDER to every connected client. Each message ends in "ÿ", and text goes as ISO-8859-1.
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-Imports System.Threading
 
 Module WxServer
 
