@@ -32,8 +32,9 @@ Public Class WxIni
     End Function
 
     Private Function ReadLines(ByVal AppName As String) As List(Of String)
-        If Not System.IO.File.Exists(IniFile(AppName)) Then Return New List(Of String)
-        Return New List(Of String)(System.IO.File.ReadAllLines(IniFile(AppName)))
+        Dim sFile As String = IniFile(AppName)
+        If Not System.IO.File.Exists(sFile) Then Return New List(Of String)
+        Return New List(Of String)(System.IO.File.ReadAllLines(sFile))
     End Function
 
     ''' <summary>

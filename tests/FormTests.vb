@@ -113,11 +113,12 @@ Public Class FormTests
     <Fact>
     Public Sub IniKeepsOneLineAKeyAndGivesTheDefaultForAMissingKey()
         Dim ini As New WxIni
-        File.Delete(Path.Combine(Path.GetDirectoryName(IniFile), "WxIniTest.ini"))
+        Dim sTestFile As String = Path.Combine(Path.GetDirectoryName(IniFile), "WxIniTest.ini")
+        File.Delete(sTestFile)
         ini.SaveSetting("WxIniTest", "Settings", "TCPPort", "1")
         ini.SaveSetting("WxIniTest", "Other", "TCPPort", "3")
         ini.SaveSetting("WxIniTest", "Settings", "TCPPort", "2")
-        Assert.Equal({"[Settings]", "TCPPort=2", "[Other]", "TCPPort=3"}, File.ReadAllLines(Path.Combine(Path.GetDirectoryName(IniFile), "WxIniTest.ini")))
+        Assert.Equal({"[Settings]", "TCPPort=2", "[Other]", "TCPPort=3"}, File.ReadAllLines(sTestFile))
         Assert.Equal("2", ini.GetSetting("WxIniTest", "Settings", "TCPPort", "0"))
         Assert.Equal("default", ini.GetSetting("WxIniTest", "Settings", "ClientId", "default"))
     End Sub
