@@ -89,6 +89,7 @@ Public Class frmAlarms
             Dim txtPopup As New frmText()
             txtPopup.txtBox.Text = wxAlarms.Item(info.Row).aaText
             txtPopup.ShowDialog()
+            txtPopup.Dispose()
         End If
     End Sub
 

@@ -31,6 +31,7 @@ Public Class frmRequest
                 txtBox.Text = "You are not connected to the Weather Message server."
             End If
         End If
+        ofForm.Dispose()
     End Sub
 
     Private Sub frmRequest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -76,6 +76,13 @@ Partial Public Class frmSettings
         Dim i As Integer
         Dim sNewFont As System.Drawing.Font
 
+        ' Nothing is saved until the numbers can be read, so the file and the globals stay whole.
+        If Not (IsNumeric(txtTcpPort.Text) And IsNumeric(txtTcpPortBackup.Text) And _
+            IsNumeric(cmbClientId.Text) And IsNumeric(cmbFontSize.Text)) Then
+            MessageBox.Show("Tcp Port, Client Id and Font Size must be numbers.", "Settings")
+            Exit Sub
+        End If
+
         Cursor.Current = Cursors.WaitCursor
 
         'Populate array choosen alarm
@@ -132,6 +139,7 @@ Partial Public Class frmSettings
             sNewFont = New System.Drawing.Font(gfOwnerForm.rtxtMessage.Font.Name, gblFontSize, System.Drawing.FontStyle.Regular)
             gfOwnerForm.rtxtMessage.Font = sNewFont
         End If
+        Cursor.Current = Cursors.Default
         Close()
     End Sub
 

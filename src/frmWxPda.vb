@@ -29,12 +29,14 @@ Public Class frmWxPda
     Private Sub mnuAlarms_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAlarms.Click
         Dim ofForm As New frmAlarms
         ofForm.ShowDialog()
+        ofForm.Dispose()
     End Sub
 
     Private Sub mnuSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSettings.Click
         Dim ofForm As New frmSettings
         ofForm.MyOwner = Me
         ofForm.ShowDialog()
+        ofForm.Dispose()
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click

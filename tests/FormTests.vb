@@ -55,6 +55,25 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub SettingsSaveWithAPortThatIsNotANumberLeavesTheFileAndTheGlobalsAsTheyWere()
+        File.Delete(IniFile)
+        LoadSettings()
+        Dim form As New frmSettings
+        form.Show()
+        form.txtTcpAddress.Text = "primary.test"
+        form.txtTcpPort.Text = "abc"
+        ' Save's notice is a modal box, the last form opened; a timer closes it.
+        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Last.Close()
+        form.cmdSave.PerformClick()
+        closer.Dispose()
+        Assert.False(File.Exists(IniFile))
+        Assert.Equal("", gblTCPAddress)
+        Assert.True(form.Visible)
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub SettingsExitAfterEditsLeavesAlarmTypesAsTheyWere()
         Dim before As wxAlarmTypes = wxType(1)
         Dim form As New frmSettings
