@@ -15,7 +15,7 @@ Partial Class frmRequest
     Friend WithEvents txtBox As System.Windows.Forms.TextBox
     Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
     Friend WithEvents txtProduct As System.Windows.Forms.TextBox
-    Friend WithEvents cmbRequest As System.Windows.Forms.Button
+    Friend WithEvents cmdRequest As System.Windows.Forms.Button
     Friend WithEvents mnuRecent As System.Windows.Forms.MenuItem
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -26,7 +26,7 @@ Partial Class frmRequest
         Me.mnuRecent = New System.Windows.Forms.MenuItem
         Me.txtBox = New System.Windows.Forms.TextBox
         Me.txtProduct = New System.Windows.Forms.TextBox
-        Me.cmbRequest = New System.Windows.Forms.Button
+        Me.cmdRequest = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'lblProduct
@@ -72,13 +72,13 @@ Partial Class frmRequest
         Me.txtProduct.Size = New System.Drawing.Size(72, 21)
         Me.txtProduct.TabIndex = 1
         '
-        'cmbRequest
+        'cmdRequest
         '
-        Me.cmbRequest.Location = New System.Drawing.Point(160, 8)
-        Me.cmbRequest.Name = "cmbRequest"
-        Me.cmbRequest.Size = New System.Drawing.Size(64, 20)
-        Me.cmbRequest.TabIndex = 0
-        Me.cmbRequest.Text = "&Request"
+        Me.cmdRequest.Location = New System.Drawing.Point(160, 8)
+        Me.cmdRequest.Name = "cmdRequest"
+        Me.cmdRequest.Size = New System.Drawing.Size(64, 20)
+        Me.cmdRequest.TabIndex = 0
+        Me.cmdRequest.Text = "&Request"
         '
         'frmRequest
         '
@@ -87,7 +87,7 @@ Partial Class frmRequest
         Me.AutoScroll = True
         Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.ControlBox = False
-        Me.Controls.Add(Me.cmbRequest)
+        Me.Controls.Add(Me.cmdRequest)
         Me.Controls.Add(Me.txtProduct)
         Me.Controls.Add(Me.txtBox)
         Me.Controls.Add(Me.lblProduct)

@@ -6,7 +6,7 @@ Public Class frmRequest
         gfRequest = Nothing
     End Sub
 
-    Private Sub cmbRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbRequest.Click
+    Private Sub cmdRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRequest.Click
         If txtProduct.Text.Length > 0 Then
             ' This status is replaced by the notice below when there is no connection.
             txtBox.Text = "Requesting " & txtProduct.Text

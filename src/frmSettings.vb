@@ -164,7 +164,7 @@ Partial Public Class frmSettings
         End With
     End Sub
 
-    Private Sub cmbBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbBrowse.Click
+    Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         Dim ofdlgOpen As System.Windows.Forms.OpenFileDialog
         Dim oResult As DialogResult
 

@@ -120,11 +120,11 @@ Public Class FormTests
         Dim form As New frmRequest
         form.Show()
         form.txtProduct.Text = "zfpoax"
-        form.cmbRequest.PerformClick()
+        form.cmdRequest.PerformClick()
         Assert.Equal("You are not connected to the Weather Message server.", form.txtBox.Text)
         form.txtProduct.Text = ""
         form.txtBox.Text = "as it was"
-        form.cmbRequest.PerformClick()
+        form.cmdRequest.PerformClick()
         Assert.Equal("as it was", form.txtBox.Text)
         form.mnuExit.PerformClick()
     End Sub

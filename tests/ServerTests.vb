@@ -62,7 +62,7 @@ Public Class ServerTests
         AcceptTheMainForm()
         gfMainForm.mnuRequest.PerformClick()
         gfRequest.txtProduct.Text = " zfpoax "
-        gfRequest.cmbRequest.PerformClick()
+        gfRequest.cmdRequest.PerformClick()
         Assert.Equal(Latin1("PZFPOAXÿ"), Received(8))
 
         wxRecentProduct.Add("TORFWD")
