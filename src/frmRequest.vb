@@ -37,8 +37,7 @@ Public Class frmRequest
     Private Sub frmRequest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtBox.WordWrap = gblWordWrap
         ' Only the size comes from gblFontSize; the designer's font face is kept.
-        Dim ofFont As New System.Drawing.Font(txtBox.Font.Name, gblFontSize, Drawing.FontStyle.Regular)
-        txtBox.Font = ofFont
+        txtBox.Font = New System.Drawing.Font(txtBox.Font.Name, gblFontSize, Drawing.FontStyle.Regular)
     End Sub
 
     Private Sub txtProduct_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProduct.GotFocus

@@ -74,7 +74,6 @@ Partial Public Class frmSettings
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Dim ini As WxIni
         Dim i As Integer
-        Dim sNewFont As System.Drawing.Font
 
         ' Nothing is saved until the numbers can be read, so the file and the globals stay whole.
         If Not (IsNumeric(txtTcpPort.Text) And IsNumeric(txtTcpPortBackup.Text) And _
@@ -136,8 +135,7 @@ Partial Public Class frmSettings
             gfOwnerForm.rtxtMessage.WordWrap = gblWordWrap
             ' Keeps the current font family but resets the style to Regular. Only the size comes
             ' from the combo, e.g. "8.5" gives 8.5.
-            sNewFont = New System.Drawing.Font(gfOwnerForm.rtxtMessage.Font.Name, gblFontSize, System.Drawing.FontStyle.Regular)
-            gfOwnerForm.rtxtMessage.Font = sNewFont
+            gfOwnerForm.rtxtMessage.Font = New System.Drawing.Font(gfOwnerForm.rtxtMessage.Font.Name, gblFontSize, System.Drawing.FontStyle.Regular)
         End If
         Cursor.Current = Cursors.Default
         Close()
